@@ -410,79 +410,79 @@ Friend Class Form1
     End Sub
 
     Sub CheckLevelStatus()
-        ' A level button is enabled only when that level's own stored score is non-zero. Level 1
-        ' is not checked here and stays enabled.
-        If levelscores(2) = 0 Then
+        ' A level button is enabled only when the previous level's stored score is non-zero, so
+        ' beating level N unlocks level N + 1. Level 1 is not checked here and stays enabled.
+        If levelscores(1) = 0 Then
             Button_Level2.Enabled = False
         Else : Button_Level2.Enabled = True
         End If
 
-        If levelscores(3) = 0 Then
+        If levelscores(2) = 0 Then
             Button_Level3.Enabled = False
         Else : Button_Level3.Enabled = True
         End If
 
-        If levelscores(4) = 0 Then
+        If levelscores(3) = 0 Then
             Button_Level4.Enabled = False
         Else : Button_Level4.Enabled = True
         End If
 
-        If levelscores(5) = 0 Then
+        If levelscores(4) = 0 Then
             Button_Level5.Enabled = False
         Else : Button_Level5.Enabled = True
         End If
 
-        If levelscores(6) = 0 Then
+        If levelscores(5) = 0 Then
             Button_Level6.Enabled = False
         Else : Button_Level6.Enabled = True
         End If
 
-        If levelscores(7) = 0 Then
+        If levelscores(6) = 0 Then
             Button_Level7.Enabled = False
         Else : Button_Level7.Enabled = True
         End If
 
-        If levelscores(8) = 0 Then
+        If levelscores(7) = 0 Then
             Button_Level8.Enabled = False
         Else : Button_Level8.Enabled = True
         End If
 
-        If levelscores(9) = 0 Then
+        If levelscores(8) = 0 Then
             Button_Level9.Enabled = False
         Else : Button_Level9.Enabled = True
         End If
 
-        If levelscores(10) = 0 Then
+        If levelscores(9) = 0 Then
             Button_Level10.Enabled = False
         Else : Button_Level10.Enabled = True
         End If
 
-        If levelscores(11) = 0 Then
+        If levelscores(10) = 0 Then
             Button_Level11.Enabled = False
         Else : Button_Level11.Enabled = True
         End If
 
-        If levelscores(12) = 0 Then
+        If levelscores(11) = 0 Then
             Button_Level12.Enabled = False
         Else : Button_Level12.Enabled = True
         End If
 
-        If levelscores(13) = 0 Then
+        If levelscores(12) = 0 Then
             Button_Level13.Enabled = False
         Else : Button_Level13.Enabled = True
         End If
 
-        If levelscores(14) = 0 Then
+        If levelscores(13) = 0 Then
             Button_Level14.Enabled = False
         Else : Button_Level14.Enabled = True
         End If
 
-        If levelscores(15) = 0 Then
+        If levelscores(14) = 0 Then
             Button_Level15.Enabled = False
         Else : Button_Level15.Enabled = True
         End If
 
-        If levelscores(16) = 0 Then
+        If levelscores(15) = 0 Then
             Button_Level16.Enabled = False
         Else : Button_Level16.Enabled = True
         End If

@@ -1,0 +1,42 @@
+// Stand-in for the Steam client API of the Steamworks.NET package: achievements are remembered
+// and every call is written to the log instead of reaching Steam.
+using System.Collections.Generic;
+using UnityEngine;
+
+namespace Steamworks
+{
+    public static class SteamUserStats
+    {
+        static readonly HashSet<string> achieved = new HashSet<string>();
+
+        public static bool RequestCurrentStats()
+        {
+            Debug.Log("Steam: RequestCurrentStats");
+            return true;
+        }
+
+        public static bool SetAchievement(string pchName)
+        {
+            achieved.Add(pchName);
+            Debug.Log("Steam: SetAchievement " + pchName);
+            return true;
+        }
+
+        public static bool GetAchievement(string pchName, out bool pbAchieved)
+        {
+            pbAchieved = achieved.Contains(pchName);
+            return true;
+        }
+
+        public static bool StoreStats()
+        {
+            Debug.Log("Steam: StoreStats");
+            return true;
+        }
+    }
+
+    public static class SteamFriends
+    {
+        public static void ActivateGameOverlayToWebPage(string pchURL) => Debug.Log("Steam: overlay opens " + pchURL);
+    }
+}
