@@ -86,7 +86,6 @@ namespace UnityEngine
 
     public class SpriteRenderer : Renderer
     {
-        public Sprite sprite;
         public Color color { get; set; } = Color.white;
     }
 
@@ -123,13 +122,13 @@ namespace UnityEngine
 
     public class BoxCollider : Collider
     {
-        public Vector3 center;
         public Vector3 size = Vector3.one;
     }
 
     public static class Physics
     {
-        // The nearest box of an active object that the ray enters within maxDistance.
+        // The nearest box of an active object (centred on it, scaled with it, never turned) that
+        // the ray enters within maxDistance.
         public static bool Raycast(Ray ray, out RaycastHit hitInfo, float maxDistance)
         {
             hitInfo = default;
@@ -139,7 +138,7 @@ namespace UnityEngine
             {
                 float[] o = { ray.origin.x, ray.origin.y, ray.origin.z }, d = { ray.direction.x, ray.direction.y, ray.direction.z };
                 var t = box.transform;
-                float[] c = { t.position.x + box.center.x * t.localScale.x, t.position.y + box.center.y * t.localScale.y, t.position.z + box.center.z * t.localScale.z };
+                float[] c = { t.position.x, t.position.y, t.position.z };
                 float[] h = { Math.Abs(box.size.x * t.localScale.x) / 2, Math.Abs(box.size.y * t.localScale.y) / 2, Math.Abs(box.size.z * t.localScale.z) / 2 };
                 float enter = 0, leave = float.MaxValue;
                 for (var i = 0; i < 3; i++)
