@@ -126,7 +126,7 @@ namespace UnityEngine
             Build(name);
         }
 
-        static GameObject Root(GameObject go) => go.transform.parent == null ? go : Root(go.transform.parent.gameObject);
+        internal static GameObject Root(GameObject go) => go.transform.parent == null ? go : Root(go.transform.parent.gameObject);
 
         // Objects made while a scene is built are awoken only once all of them exist and hold
         // their settings, as when Unity loads a scene.

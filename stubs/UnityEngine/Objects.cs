@@ -12,12 +12,8 @@ namespace UnityEngine
         public string name;
 
         // Marks the root object of target so that scene loads do not destroy it.
-        public static void DontDestroyOnLoad(Object target)
-        {
-            var go = target as GameObject ?? ((Component)target).gameObject;
-            while (go.transform.parent != null) go = go.transform.parent.gameObject;
-            go.kept = true;
-        }
+        public static void DontDestroyOnLoad(Object target) =>
+            Engine.Root(target as GameObject ?? ((Component)target).gameObject).kept = true;
     }
 
     public enum SendMessageOptions { RequireReceiver, DontRequireReceiver }
