@@ -93,18 +93,24 @@ public class Scenes
         var play = Canvas("Canvas_InGame", false);
         g.Canvas_InGame = play;
         g.Text_CurrentPixels = Text(play.gameObject, "Text_CurrentPixels", "");
-        g.Button_Pause = Button(play, "Button_Pause", g.Button_Pause_Click, g.Sprite_Button_Play = Sprite("Play"));
+        g.Button_Pause = Button(play, "Button_Pause", g.Button_Pause_Click);
+        g.Sprite_Button_Play = Sprite("Play");
         g.Sprite_Button_Pause = Sprite("Pause");
+        g.Button_Speed = Button(play, "Button_Speed", g.Button_ChangeSpeed_Click);
         g.Sprite_Speed_1 = Sprite("Speed_1");
-        g.Button_Speed = Button(play, "Button_Speed", g.Button_ChangeSpeed_Click, g.Sprite_Speed_2 = Sprite("Speed_2"));
+        g.Sprite_Speed_2 = Sprite("Speed_2");
         g.Sprite_Speed_3 = Sprite("Speed_3");
-        g.Button_Dot = Button(play, "Button_Dot", g.Button_ClickMode1, g.Sprite_Button_Dot_Off = Sprite("Dot_Off"));
+        g.Button_Dot = Button(play, "Button_Dot", g.Button_ClickMode1);
+        g.Sprite_Button_Dot_Off = Sprite("Dot_Off");
         g.Sprite_Button_Dot_On = Sprite("Dot_On");
-        g.Button_Glider = Button(play, "Button_Glider", g.Button_ClickMode2, g.Sprite_Button_Glider_On = Sprite("Glider_On"));
+        g.Button_Glider = Button(play, "Button_Glider", g.Button_ClickMode2);
+        g.Sprite_Button_Glider_On = Sprite("Glider_On");
         g.Sprite_Button_Glider_Off = Sprite("Glider_Off");
-        g.Button_LWSS1 = Button(play, "Button_LWSS1", g.Button_ClickMode3, g.Sprite_Button_LWSS1_Off = Sprite("LWSS1_Off"));
+        g.Button_LWSS1 = Button(play, "Button_LWSS1", g.Button_ClickMode3);
+        g.Sprite_Button_LWSS1_Off = Sprite("LWSS1_Off");
         g.Sprite_Button_LWSS1_On = Sprite("LWSS1_On");
-        g.Button_LWSS2 = Button(play, "Button_LWSS2", g.Button_ClickMode4, g.Sprite_Button_LWSS2_Off = Sprite("LWSS2_Off"));
+        g.Button_LWSS2 = Button(play, "Button_LWSS2", g.Button_ClickMode4);
+        g.Sprite_Button_LWSS2_Off = Sprite("LWSS2_Off");
         g.Sprite_Button_LWSS2_On = Sprite("LWSS2_On");
         Button(play, "Button_Menu_InGame", g.Button_Menu_InGame_Click);
         Button(play, "Button_GenerateCode", g.Button_GenerateCode_Click);
@@ -159,12 +165,11 @@ public class Scenes
     }
 
     // A button whose OnClick calls onClick; the ui command finds it by that method's name.
-    Button Button(Canvas canvas, string name, UnityAction onClick, Sprite sprite = null)
+    Button Button(Canvas canvas, string name, UnityAction onClick)
     {
         var go = Make(name, canvas.gameObject);
         var button = go.AddComponent<Button>();
         button.image = go.AddComponent<Image>();
-        button.image.sprite = sprite;
         button.onClick.AddListener(onClick);
         Buttons[onClick.Method.Name] = button;
         return button;

@@ -181,10 +181,8 @@ public class GameTests : IDisposable
     public void TheSandboxFillsAtRandomClearsAndUnlocksItsAchievement()
     {
         game.ToPuzzle();
-        game.Choose("Button_SimulationMode_Click");
+        Assert.Contains("Steam: SetAchievement BACH_SIM", game.Play("ui Button_SimulationMode_Click", "frames 61"));
         Assert.Equal("R - Random | C - Clean", Text("Text_CurrentPixels"));
-        Steamworks.SteamUserStats.GetAchievement("BACH_SIM", out var unlocked);
-        Assert.True(unlocked);
         Assert.Equal(0, Cells());
 
         game.Play("key r", "frames 1");

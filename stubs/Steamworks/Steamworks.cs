@@ -1,14 +1,11 @@
-// Stand-in for the Steam client API of the Steamworks.NET package: achievements are remembered
-// and every call is written to the log instead of reaching Steam.
-using System.Collections.Generic;
+// Stand-in for the Steam client API of the Steamworks.NET package: every call is written to the
+// log instead of reaching Steam.
 using UnityEngine;
 
 namespace Steamworks
 {
     public static class SteamUserStats
     {
-        static readonly HashSet<string> achieved = new HashSet<string>();
-
         public static bool RequestCurrentStats()
         {
             Debug.Log("Steam: RequestCurrentStats");
@@ -17,14 +14,7 @@ namespace Steamworks
 
         public static bool SetAchievement(string pchName)
         {
-            achieved.Add(pchName);
             Debug.Log("Steam: SetAchievement " + pchName);
-            return true;
-        }
-
-        public static bool GetAchievement(string pchName, out bool pbAchieved)
-        {
-            pbAchieved = achieved.Contains(pchName);
             return true;
         }
 
