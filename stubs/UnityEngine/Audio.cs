@@ -40,7 +40,9 @@ namespace UnityEngine
 
         public void Play()
         {
-            if (clip != null) startedAt = Time.time;
+            if (clip == null) return;
+            startedAt = Time.time;
+            Debug.Log("[audio] " + clip.name + " at " + volume);
         }
 
         public void PlayOneShot(AudioClip clip, float volumeScale) => Debug.Log("[audio] " + clip.name + " at " + volumeScale);
