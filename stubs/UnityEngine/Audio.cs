@@ -1,5 +1,6 @@
 // Stand-in for the Unity engine (not rebuilt here): audio clips and sources that keep time but
-// make no sound, and Resources, which loads the clips of a Resources folder beside the program.
+// make no sound, only logging each clip they start, and Resources, which loads the clips of a
+// Resources folder beside the program.
 using System;
 using System.IO;
 using System.Linq;
