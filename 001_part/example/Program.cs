@@ -12,9 +12,11 @@ public static class Program
 {
     public static void Main()
     {
-        // As a Unity build keeps its data beside the program, in a folder named after it.
+        // As a Unity build keeps its data beside the program, in a folder named after it, and the
+        // player's files in a folder of the user's.
         Application.dataPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Example_Data");
-        Directory.CreateDirectory(Application.dataPath);
+        Application.persistentDataPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Example");
+        Directory.CreateDirectory(Application.persistentDataPath);
         var scenes = new Scenes();
         scenes.Register();
         Engine.Boot("Intro");

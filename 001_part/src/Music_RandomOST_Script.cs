@@ -15,7 +15,8 @@ public class Music_RandomOST_Script : MonoBehaviour {
 	// Use this for initialization
 	void Start () {
 		
-		PlayerPrefs.SetInt("Music_Available",1);
+		// Music is on until the player turns it off; a stored 0 is kept.
+		if (!PlayerPrefs.HasKey("Music_Available")) PlayerPrefs.SetInt("Music_Available",1);
 		
 		Music_Available = PlayerPrefs.GetInt("Music_Available");
 		if(Music_Available == 0)

@@ -22,9 +22,9 @@ public class SaveGame_Script : MonoBehaviour {
 
 		BinaryFormatter bf = new BinaryFormatter();
 		FileStream file;
-        // save to app directory
+        // save to the player's folder; the app directory may be read-only
         
-        file = File.Create(Application.dataPath + @"/Bacteria_SaveFile.dat");
+        file = File.Create(Application.persistentDataPath + @"/Bacteria_SaveFile.dat");
 
 
         PlayerData data = new PlayerData();
@@ -116,7 +116,7 @@ public class SaveGame_Script : MonoBehaviour {
     public void SaveGame_Load()
     {
 		// Load works only on a file in the same folder that SaveGame_Save writes to.
-		if (File.Exists (Application.dataPath + @"/Bacteria_SaveFile.dat")) 
+		if (File.Exists (Application.persistentDataPath + @"/Bacteria_SaveFile.dat")) 
 		{
 			BinaryFormatter bf = new BinaryFormatter ();
 			// Without this binder, the file could name any serializable type to be created on
@@ -124,10 +124,11 @@ public class SaveGame_Script : MonoBehaviour {
 			bf.Binder = new PlayerDataBinder ();
 			FileStream file;
 
-			file = File.Open (Application.dataPath + @"/Bacteria_SaveFile.dat", FileMode.Open);
+			file = File.Open (Application.persistentDataPath + @"/Bacteria_SaveFile.dat", FileMode.Open);
 			// The binder only lets PlayerData through, so this cast matches the type it allows.
-			PlayerData data = (PlayerData)bf.Deserialize (file);
-			file.Close ();
+			PlayerData data;
+			try { data = (PlayerData)bf.Deserialize (file); }
+			finally { file.Close (); }
 
 			// These keys must match the ones read in SaveGame_Save, or values saved under one key
 			// are restored under another.

@@ -922,6 +922,10 @@ if (CurrentFrame>SkipFrames)
                                 float SizeY = 9.8f;
 
                                 point = hit.point;
+                                // The clicked cell, as the writes below work it out. A stamp is
+                                // placed only where all of its cells lie on the board.
+                                int CellX = (int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1;
+                                int CellY = (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1;
 
                                 // On Medium, cells can only be placed where column + row < 40,
                                 // which is the area cut off by the cyan border. A click outside it
@@ -948,7 +952,7 @@ if (CurrentFrame>SkipFrames)
                                     // The glider stamp sets 5 cells around the clicked cell and
                                     // costs 5 points. It only ever adds cells and never clears
                                     // any.
-                                    if ((ClickMode == 1)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-39))
+                                    if ((ClickMode == 1)&&(CellX>1)&&(CellY>0)&&(CellY<height-1))
                                         {
                                         world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1, 0] = 1;
                                         tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1)] = new Color(1, 1, 1, 1);
@@ -963,7 +967,7 @@ if (CurrentFrame>SkipFrames)
                                         PointsUsedForThatLevel += 5;  
                                         }
                                     // This stamp sets 9 cells and costs 9 points.
-                                    if ((ClickMode == 2)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-39))
+                                    if ((ClickMode == 2)&&(CellX>1)&&(CellX<width-2)&&(CellY>0)&&(CellY<height-2))
                                         {
                                         world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -1, 0] = 1;
                                         tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -1)] = new Color(1, 1, 1, 1);
@@ -986,7 +990,7 @@ if (CurrentFrame>SkipFrames)
                                         PointsUsedForThatLevel += 9;  
                                         }
                                     // This stamp sets another 9-cell shape and costs 9 points.
-                                    if ((ClickMode == 3)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-38))
+                                    if ((ClickMode == 3)&&(CellX>1)&&(CellX<width-1)&&(CellY>1)&&(CellY<height-2))
                                         {
                                         world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -2, 0] = 1;
                                         tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -2)] = new Color(1, 1, 1, 1);
@@ -1026,7 +1030,7 @@ if (CurrentFrame>SkipFrames)
                                                         }
                                                  PointsUsedForThatLevel += 1;
                                                  } 
-                                            if ((ClickMode == 1)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-39))
+                                            if ((ClickMode == 1)&&(CellX>1)&&(CellY>0)&&(CellY<height-1))
                                                 {
                                                 world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1, 0] = 1;
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1)] = new Color(1, 1, 1, 1);
@@ -1040,7 +1044,7 @@ if (CurrentFrame>SkipFrames)
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 -2) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1)] = new Color(1, 1, 1, 1);
                                                 PointsUsedForThatLevel += 5;  
                                                 }
-                                            if ((ClickMode == 2)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-39))
+                                            if ((ClickMode == 2)&&(CellX>1)&&(CellX<width-2)&&(CellY>0)&&(CellY<height-2))
                                                 {
                                                 world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -1, 0] = 1;
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -1)] = new Color(1, 1, 1, 1);
@@ -1062,7 +1066,7 @@ if (CurrentFrame>SkipFrames)
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +2) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1)] = new Color(1, 1, 1, 1);
                                                 PointsUsedForThatLevel += 9;  
                                                 }
-                                            if ((ClickMode == 3)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-38))
+                                            if ((ClickMode == 3)&&(CellX>1)&&(CellX<width-1)&&(CellY>1)&&(CellY<height-2))
                                                 {
                                                 world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -2, 0] = 1;
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -2)] = new Color(1, 1, 1, 1);
@@ -1102,7 +1106,7 @@ if (CurrentFrame>SkipFrames)
                                                             }
                                                     PointsUsedForThatLevel += 1;
                                                     } 
-                                            if ((ClickMode == 1)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-39))
+                                            if ((ClickMode == 1)&&(CellX>1)&&(CellY>0)&&(CellY<height-1))
                                                 {
                                                 world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1, 0] = 1;
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1)] = new Color(1, 1, 1, 1);
@@ -1116,7 +1120,7 @@ if (CurrentFrame>SkipFrames)
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 -2) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1)] = new Color(1, 1, 1, 1);
                                                 PointsUsedForThatLevel += 5;  
                                                 }
-                                            if ((ClickMode == 2)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-39))
+                                            if ((ClickMode == 2)&&(CellX>1)&&(CellX<width-2)&&(CellY>0)&&(CellY<height-2))
                                                 {
                                                 world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -1, 0] = 1;
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -1)] = new Color(1, 1, 1, 1);
@@ -1138,7 +1142,7 @@ if (CurrentFrame>SkipFrames)
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +2) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1)] = new Color(1, 1, 1, 1);
                                                 PointsUsedForThatLevel += 9;  
                                                 }
-                                            if ((ClickMode == 3)&&(Mathf.Ceil(point.x / 10*width)>-38)&&(Mathf.Ceil(-point.y/ 10*height)>-38))
+                                            if ((ClickMode == 3)&&(CellX>1)&&(CellX<width-1)&&(CellY>1)&&(CellY<height-2))
                                                 {
                                                 world[(int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1, (int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -2, 0] = 1;
                                                 tempArray[((int)Mathf.Ceil((point.x + MinX) / SizeX * width) -1 +1) * height + ((int)Mathf.Ceil((-point.y + MinY) / SizeY * height) -1 -2)] = new Color(1, 1, 1, 1);
@@ -1208,9 +1212,9 @@ public void Button_Menu_InGame_Click()
             }
         else
             {
-            // After a solved level the board is redrawn, so level select shows the puzzle's
-            // starting pattern again and not the solved board.
-            if (CurrentGameMode == 3)
+            // After a level, solved or not, the board is redrawn, so level select shows the
+            // puzzle's starting pattern again and not the cells placed or grown in play.
+            if ((CurrentGameMode == 2)||(CurrentGameMode == 3))
                 {
                 DrawLevel();
                 OneStepForLevel();
@@ -2008,6 +2012,8 @@ private System.Collections.IEnumerator ChangingLevelAnimation()
     {
 
     
+    // The new level opens only once DrawLevel below has drawn it and set its lock.
+    LevelIsBlocked = true;
     Camera.main.GetComponent<CameraFilterPack_OldFilm_Cutting2>().enabled = true;
     Text_PersonalBest.SetActive(false);
     for (int i = 0; i < 7; i++)
@@ -2065,11 +2071,8 @@ private System.Collections.IEnumerator RoundAnimation()
         GreenPortal_RoundAnimation.GetComponent<EffectSettings>().IsVisible = true;
         yield return new WaitForSeconds(2f);
         GreenPortal_RoundAnimation.GetComponent<EffectSettings>().IsVisible = false;
+        RoundAnimationInProgress = false;
         }
-
-    // This also runs when the call was skipped, so that skipped call clears the flag while the
-    // first call is still running.
-    RoundAnimationInProgress = false;
     }
 
 

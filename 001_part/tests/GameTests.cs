@@ -84,6 +84,12 @@ public class GameTests : IDisposable
         game.Play("ui Button_MainMenu_Settings_Click", "ui Button_MainMenu_Music_Click", "frames 1");
         Assert.Equal(0f, music.volume);
         Assert.Equal("Music: Off", Text("MusicText"));
+
+        // The next start finds the setting stored as off.
+        game.Restart();
+        PlayerPrefs.SetInt("Music_Available", 0);
+        game.Play("frames 1");
+        Assert.Equal(0f, game.Find<AudioSource>("GameObject_MusicPlayer").volume);
     }
 
     [Fact]
@@ -121,7 +127,9 @@ public class GameTests : IDisposable
         Assert.Contains("Level number:31", game.Play("ui LevelLeft", "frames 50"));
         Assert.Equal("Level blocked", Text("Text_PersonalBest"));
         Assert.Contains("Level number:1", game.Play("ui LevelRight", "frames 50"));
-        Assert.Contains("Level number:2", game.Play("ui LevelRight", "frames 50"));
+        // A click while the next level is still being drawn does not open it.
+        Assert.Contains("Level number:2", game.Play("ui LevelRight", "frames 1", Session.Cell(40, 40), "frames 49"));
+        Assert.False(game.Scenes.Game.Canvas_InGame.gameObject.activeSelf);
         Assert.Equal("Level blocked", Text("Text_PersonalBest"));
         Open();
         Assert.False(game.Scenes.Game.Canvas_InGame.gameObject.activeSelf);
@@ -144,6 +152,12 @@ public class GameTests : IDisposable
         Assert.Equal(before, Cells());
         game.Play(Session.Cell(20, 18), "frames 1");
         Assert.Equal(before + 5, Cells());
+
+        // Leaving unsolved puts the level back as it starts.
+        game.Play("ui Button_Menu_InGame_Click", "frames 2");
+        Open();
+        Assert.Equal(before, Cells());
+        game.Play(Session.Cell(20, 18), "frames 1");
 
         game.Play("ui Button_Pause_Click", "frames 20");
         Assert.StartsWith("Unstable cells: ", Text("Text_CurrentPixels"));
@@ -189,6 +203,14 @@ public class GameTests : IDisposable
         Assert.InRange(Cells(), 1000, 3200);
         game.Play("key c", "frames 1");
         Assert.Equal(0, Cells());
+
+        // A glider goes down only where all five cells fit: not on the bottom row or column 1,
+        // but on the right edge, which it does not pass.
+        game.Play(Session.Cell(40, 79), "frames 1", Session.Cell(1, 40), "frames 1");
+        Assert.Equal(0, Cells());
+        game.Play(Session.Cell(79, 40), "frames 1");
+        Assert.Equal(5, Cells());
+        Assert.DoesNotContain("Exception", game.Log);
     }
 
     [Fact]

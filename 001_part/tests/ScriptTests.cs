@@ -20,7 +20,9 @@ public class ScriptTests : IDisposable
     {
         Engine.Reset();
         Directory.CreateDirectory(folder);
-        Application.dataPath = folder;
+        // The data folder of an installed game may not be writable; this one does not even exist.
+        Application.dataPath = Path.Combine(folder, "Example_Data");
+        Application.persistentDataPath = folder;
         save = new GameObject("SteamworksObject").AddComponent<SaveGame_Script>();
         for (var k = 0; k < Keys.Length; k++) PlayerPrefs.SetInt(Keys[k], k + 1);
     }

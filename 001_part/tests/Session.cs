@@ -29,7 +29,7 @@ public sealed class Session : IDisposable
     public void Restart()
     {
         Engine.Reset();
-        Application.dataPath = Folder;
+        Application.persistentDataPath = Folder;
         Scenes.Register();
         Engine.Boot("Intro");
     }

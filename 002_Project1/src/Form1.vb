@@ -36,15 +36,17 @@ Friend Class Form1
     ''' the 1018 by 552 client area.
     ''' </summary>
     Public Sub viv()
-		CreateGraphics.DrawImage(PictureBox3.Image, 0, 0, 1024, 576)
+		Dim g As Graphics = CreateGraphics()
+		g.DrawImage(PictureBox3.Image, 0, 0, 1024, 576)
 		Dim i As Object, j As Object
 		For i = 1 To 55
 			For j = 1 To 28
 				If a(i, j) = 1 Then
-					CreateGraphics.DrawImage(Picture1.Image, 18 * i, 18 * j, 18, 18)
+					g.DrawImage(Picture1.Image, 18 * i, 18 * j, 18, 18)
 				End If
 			Next j
 		Next i
+		g.Dispose()
 	End Sub
 
 	''' <summary>
@@ -95,6 +97,10 @@ Friend Class Form1
 
 		Timer1.Enabled = False
 		Command1.Text = "4"
+		' As in the blank editor, no level's best is at stake and the moves count from 0 again.
+		SelectedLevel = 0
+		gamesteps = 0
+		gamestepsfinal = 0
 
 		For i = 1 To 55
 			For j = 1 To 28
@@ -1731,6 +1737,9 @@ Friend Class Form1
         ' SelectedLevel 0 sends the blank editor's score to levelscores(0). That index exists but
         ' is not written to the data file.
         SelectedLevel = 0
+        ' The moves count from 0 again, as on the first start, and the end countdown is disarmed.
+        gamesteps = 0
+        gamestepsfinal = 0
 
         For i = 1 To 55
             For j = 1 To 28

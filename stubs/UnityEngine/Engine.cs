@@ -263,6 +263,8 @@ namespace UnityEngine
     {
         // The folder of the game's data files; the host sets it.
         public static string dataPath { get; set; } = ".";
+        // The folder where the game may write the player's files; the host sets it.
+        public static string persistentDataPath { get; set; } = ".";
 
         public static void LoadLevel(string name) => SceneManager.LoadScene(name);
 
@@ -282,6 +284,7 @@ namespace UnityEngine
         internal static readonly Dictionary<string, int> values = new Dictionary<string, int>();
 
         public static int GetInt(string key) => values.TryGetValue(key, out var value) ? value : 0;
+        public static bool HasKey(string key) => values.ContainsKey(key);
         public static void SetInt(string key, int value) => values[key] = value;
     }
 
