@@ -108,6 +108,7 @@ private int StepsForThatLevel = 0;
 private int StepsWithNoYellow = 0;
 
 private bool LevelIsBlocked = false;
+private int LevelChangesRunning = 0;
         
 private string LevelCode = "";
 
@@ -895,7 +896,7 @@ if (CurrentFrame>SkipFrames)
                 {
                     // A click on the board while on level select opens the highlighted level,
                     // unless that level is locked or the one-second menu guard is still running.
-                    // PointsUsedForThatLevel and StepsForThatLevel restart at 0.
+                    // PointsUsedForThatLevel, StepsForThatLevel and StepsWithNoYellow restart at 0.
                     if ((MenuOpened == false)&(CurrentGameMode == 1)&(LevelIsBlocked==false)&(MainMenuClickPause==false)) 
                     { 
                     StartCoroutine (LevelSelectedAnimation());
@@ -904,6 +905,7 @@ if (CurrentFrame>SkipFrames)
                     CurrentGameMode = 2;
                     PointsUsedForThatLevel = 0;
                     StepsForThatLevel = 0;
+                    StepsWithNoYellow = 0;
                     Text_CurrentPixels.text = "";
                     }
                     else
@@ -2012,7 +2014,9 @@ private System.Collections.IEnumerator ChangingLevelAnimation()
     {
 
     
-    // The new level opens only once DrawLevel below has drawn it and set its lock.
+    // The new level opens only once DrawLevel below has drawn it and set its lock, and no later
+    // change is still running.
+    LevelChangesRunning += 1;
     LevelIsBlocked = true;
     Camera.main.GetComponent<CameraFilterPack_OldFilm_Cutting2>().enabled = true;
     Text_PersonalBest.SetActive(false);
@@ -2036,6 +2040,8 @@ private System.Collections.IEnumerator ChangingLevelAnimation()
     Text_PersonalBest.SetActive(true);
     DrawLevel();
     OneStepForLevel();
+    LevelChangesRunning -= 1;
+    if (LevelChangesRunning > 0) LevelIsBlocked = true;
     }
 
 

@@ -127,6 +127,10 @@ public class GameTests : IDisposable
         Assert.Contains("Level number:31", game.Play("ui LevelLeft", "frames 50"));
         Assert.Equal("Level blocked", Text("Text_PersonalBest"));
         Assert.Contains("Level number:1", game.Play("ui LevelRight", "frames 50"));
+        // A click after the first of two quick changes has ended, while the second still runs,
+        // does not open the level either.
+        game.Play("ui LevelLeft", "frames 20", "ui LevelRight", "frames 25", Session.Cell(40, 40), "frames 30");
+        Assert.False(game.Scenes.Game.Canvas_InGame.gameObject.activeSelf);
         // A click while the next level is still being drawn does not open it.
         Assert.Contains("Level number:2", game.Play("ui LevelRight", "frames 1", Session.Cell(40, 40), "frames 49"));
         Assert.False(game.Scenes.Game.Canvas_InGame.gameObject.activeSelf);
@@ -296,6 +300,22 @@ public class GameTests : IDisposable
             Assert.Equal(from + cells, LeftmostColumn());
             game.Play("ui Button_ChangeSpeed_Click");
         }
+    }
+
+    [Fact]
+    public void AColourLevelIsSolvedOnlyByTwoStepsWithoutBirthsInTheSameRun()
+    {
+        game.ToPuzzle();
+        PlayerPrefs.SetInt("Puzzle2", 50);
+        game.Choose("Button_PlayColored_Click");
+        game.Play("ui LevelRight", "frames 50", "ui LevelRight", "frames 50");
+        Open();
+        // Level 3 has no births on its first counted step, but has them on the next.
+        game.Play("ui Button_Pause_Click", "frames 4", "ui Button_Pause_Click", "ui Button_Menu_InGame_Click", "frames 2");
+        Open();
+        game.Play("ui Button_Pause_Click", "frames 20");
+        Assert.StartsWith("Unstable cells: ", Text("Text_CurrentPixels"));
+        Assert.Equal(10000, PlayerPrefs.GetInt("Puzzle3"));
     }
 
     [Fact]

@@ -55,11 +55,13 @@ Friend Class Form1
 	''' </summary>
 	Public Sub viv1(ByVal i As Integer, ByVal j As Integer)
 
+		Dim g As Graphics = CreateGraphics()
 		If b(i, j) = 1 Then
-			CreateGraphics.DrawImage(Picture1.Image, 18 * i, 18 * j, 18, 18)
+			g.DrawImage(Picture1.Image, 18 * i, 18 * j, 18, 18)
 		Else
-			CreateGraphics.DrawImage(Picture3.Image, 18 * i, 18 * j, 18, 18)
+			g.DrawImage(Picture3.Image, 18 * i, 18 * j, 18, 18)
 		End If
+		g.Dispose()
 	End Sub
 
     ''' <summary>
