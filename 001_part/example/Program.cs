@@ -20,6 +20,8 @@ public static class Program
         var scenes = new Scenes();
         scenes.Register();
         Engine.Boot("Intro");
+        // As a Unity build shows its first frame, and so starts the scripts, before any input.
+        Engine.Frame();
         string line;
         while (Engine.Running && (line = Console.ReadLine()) != null) Run(scenes, line);
         Application.Quit();
