@@ -9,9 +9,9 @@ Friend Class Form1
 	Const n As Short = 29
 	Const vr As Short = 100
 	''' <summary>
-	''' Cell size in pixels. It must match the 18 used by viv and viv1 when drawing.
+	''' Cell size in pixels, for drawing the cells and for finding the one clicked.
 	''' </summary>
-	Const shs As Short = 18
+	Const CellSize As Short = 18
 	Const sm As Short = -10
 	''' <summary>
 	''' Cells hold 0 or 1 as Object values, so the neighbour sums and comparisons are late-bound.
@@ -35,14 +35,14 @@ Friend Class Form1
     ''' pixels square at (18*i, 18*j); cell (55, 28) spans x 990 to 1008 and y 504 to 522, inside
     ''' the 1018 by 552 client area.
     ''' </summary>
-    Public Sub viv()
+    Public Sub DrawBoard()
 		Dim g As Graphics = CreateGraphics()
 		g.DrawImage(PictureBox3.Image, 0, 0, 1024, 576)
 		Dim i As Object, j As Object
 		For i = 1 To 55
 			For j = 1 To 28
 				If a(i, j) = 1 Then
-					g.DrawImage(Picture1.Image, 18 * i, 18 * j, 18, 18)
+					g.DrawImage(Picture1.Image, CellSize * i, CellSize * j, CellSize, CellSize)
 				End If
 			Next j
 		Next i
@@ -51,15 +51,15 @@ Friend Class Form1
 
 	''' <summary>
 	''' Draws one cell from its new state in b, so it must be called after b(i, j) is set for this
-	''' generation. Unlike viv, dead cells get the Picture3 tile.
+	''' generation. Unlike DrawBoard, dead cells get the Picture3 tile.
 	''' </summary>
-	Public Sub viv1(ByVal i As Integer, ByVal j As Integer)
+	Public Sub DrawCell(ByVal i As Integer, ByVal j As Integer)
 
 		Dim g As Graphics = CreateGraphics()
 		If b(i, j) = 1 Then
-			g.DrawImage(Picture1.Image, 18 * i, 18 * j, 18, 18)
+			g.DrawImage(Picture1.Image, CellSize * i, CellSize * j, CellSize, CellSize)
 		Else
-			g.DrawImage(Picture3.Image, 18 * i, 18 * j, 18, 18)
+			g.DrawImage(Picture3.Image, CellSize * i, CellSize * j, CellSize, CellSize)
 		End If
 		g.Dispose()
 	End Sub
@@ -111,7 +111,7 @@ Friend Class Form1
 				a(i, j) = Int(Rnd() + 0.5)
 			Next j
 		Next i
-		viv()
+		DrawBoard()
 		' Form1_MouseClick lets mode 2 toggle any playfield cell while Timer1 is stopped.
 		editormode = 2
 		'editormode=2 - cycles are off.Can't draw pixels.
@@ -214,16 +214,16 @@ Friend Class Form1
 
         editormode = 0
 
-        Dim sw As System.IO.StreamReader
+        Dim sr As System.IO.StreamReader
         Me.BackgroundImage = PictureBox4.Image
         'Open text file for reading
-        sw = New System.IO.StreamReader("Data\GameData.txt")
+        sr = New System.IO.StreamReader("Data\GameData.txt")
         Dim n As Integer
 
         For n = 1 To 16
-            levelscores(n) = Int(sw.ReadLine())
+            levelscores(n) = Int(sr.ReadLine())
         Next n
-        sw.Close()
+        sr.Close()
 
         RecordsUpdate()
 
@@ -294,7 +294,7 @@ Friend Class Form1
                 ' flipped, and only flipped cells are repainted. This must run before b is copied
                 ' into a; after the copy the sum is always 0 or 2.
                 If b(i, j) + a(i, j) = 1 Then
-                    viv1(i, j)
+                    DrawCell(i, j)
                 End If
                 a(i, j) = b(i, j)
                 ' ps counts live cells in the new generation; the end test and the score both use
@@ -307,7 +307,7 @@ Friend Class Form1
         ' fraction. Drawing made through CreateGraphics is not kept by the form, so this also
         ' brings back cells lost when the window repaints.
         If gamesteps / 20 = Fix(gamesteps / 20) Then
-            viv()
+            DrawBoard()
         End If
 
         ' The final move is shown once the end countdown has been armed.
@@ -323,7 +323,7 @@ Friend Class Form1
             gamestepsfinal = gamesteps + 11
         End If
         If gamesteps = gamestepsfinal Then
-            viv()
+            DrawBoard()
             Timer1.Enabled = False
             ' The score uses the live count at the final step. Finishing at step 161 with 6 cells
             ' left gives 2000 - 161 - 24 = 1815. Slow or crowded endings would go below zero and
@@ -410,7 +410,7 @@ Friend Class Form1
                 a(i, j) = b(i, j)
             Next j
         Next i
-        viv()
+        DrawBoard()
         timer2clicks = timer2clicks + 1
         If timer2clicks = 5 Then
             Timer2.Enabled = False
@@ -1572,7 +1572,7 @@ Friend Class Form1
 
         End If
         ' PictureBox2 marks the right edge of the editable start zone.
-        viv()
+        DrawBoard()
         PictureBox2.Visible = True
 
         Command4.Visible = True
@@ -1748,7 +1748,7 @@ Friend Class Form1
                 a(i, j) = 0
             Next j
         Next i
-        viv()
+        DrawBoard()
         ' Until Command1 starts the run, any playfield cell can be toggled.
         editormode = 2
         'editormode=2 - cycles are off.Can't draw pixels.
@@ -1764,8 +1764,8 @@ Friend Class Form1
             ' before dividing by the 18-pixel cell size, with a further 20 taken from y. Int
             ' floors, so an offset of (370, 200) maps to i = 20, j = 10. Results of 0 or below
             ' fail the range tests that follow.
-            i = Int((MousePosition.X - Me.Location.X) / shs)
-            j = Int((MousePosition.Y - Me.Location.Y - 20) / shs)
+            i = Int((MousePosition.X - Me.Location.X) / CellSize)
+            j = Int((MousePosition.Y - Me.Location.Y - 20) / CellSize)
 
             ' In editor mode (2) any cell from 1..55 by 1..28 can be toggled, since m = 56 and n =
             ' 29 act as exclusive bounds.
@@ -1775,7 +1775,7 @@ Friend Class Form1
                 Else : a(i, j) = 0
                 End If
 
-                viv()
+                DrawBoard()
             End If
             ' Before a level starts (mode 1), edits are limited to columns 1 to 19. Column 20 is
             ' drawn from x = 360, just right of the one-pixel PictureBox2 line at x = 359. Mode 0
@@ -1786,7 +1786,7 @@ Friend Class Form1
                 Else : a(i, j) = 0
                 End If
 
-                viv()
+                DrawBoard()
             End If
         End If
 
