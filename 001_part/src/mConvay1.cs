@@ -96,10 +96,10 @@ public GameObject GreenPortal_WinAnimation;
 private int CurrentFrame = 0;
 private int SkipFrames = 0;
 /// <summary>
-/// cp counts the live cells after a step; cpy counts the pixels drawn pure yellow, which are the
-/// cells born on that step.
+/// LivingCells counts the live cells after a step; YellowCells counts the pixels drawn pure
+/// yellow, which are the cells born on that step.
 /// </summary>
-private int cp, cpy = 0;
+private int LivingCells, YellowCells = 0;
 private int PointsUsedForThatLevel = 0;
 private int StepsForThatLevel = 0;
 /// <summary>
@@ -185,7 +185,7 @@ void Start()
     // music volume.
     EffectAudio = audios[1];
         
-    float AspectRatio = (float)Screen.width/(float)Screen.height;
+    float AspectRatio = (float)Screen.width/Screen.height;
         // Turns off the plasma filter on screens narrower than 3:2.
         if (AspectRatio < 1.5f)
         {
@@ -274,8 +274,9 @@ if (CurrentFrame>SkipFrames)
                    
                       if (HardcoreMode == 0) 
                       { 
-                      // In colour mode a newborn cell is painted pure yellow (1,1,0). The cpy
-                      // count further down detects births by looking for exactly this colour.
+                      // In colour mode a newborn cell is painted pure yellow (1,1,0). The
+                      // YellowCells count further down detects births by looking for exactly this
+                      // colour.
                       tempArray[i * height + j] = new Color(1, 1, 0, 1);
                       }  
                     }
@@ -335,27 +336,27 @@ if (CurrentFrame>SkipFrames)
                     }
                 }
 
-                cp = 0;
-                cpy = 0;
+                LivingCells = 0;
+                YellowCells = 0;
                 for (int i = 0; i < sx; i++)
                     {
                     for (int j = 0; j < sy; j++)
                         {
                             if (world[i, j, 0] == 1) 
                             { 
-                                cp += 1; 
+                                LivingCells += 1; 
                             }
                         
                             // Reads back the pixels written by SetPixels above. Only pure yellow,
                             // meaning a cell born this step, is counted. In B/W mode every cell is
-                            // white, so cpy stays 0 there.
+                            // white, so YellowCells stays 0 there.
                             if (texture.GetPixel(i, j).r == 1)
                                 {
                                 if (texture.GetPixel(i, j).g == 1) 
                                     {
                                     if (texture.GetPixel(i, j).b == 0) 
                                         {
-                                        cpy += 1; 
+                                        YellowCells += 1; 
                                         }
                                     }
                                 }
@@ -366,13 +367,13 @@ if (CurrentFrame>SkipFrames)
             // failing, fewer than 10 counts as solved, and exactly 10 changes nothing.
             if ((CurrentGameMode==2)&&(HardcoreMode == 1))
                 {
-                if (cp>10)
+                if (LivingCells>10)
                     {
-                    Text_CurrentPixels.text = "Living cells: " + cp + " < 10";
+                    Text_CurrentPixels.text = "Living cells: " + LivingCells + " < 10";
                     Text_CurrentPixels.color = Color.red;
                     }
                     else
-                       if ((StepsForThatLevel>0)&&(cp<10))
+                       if ((StepsForThatLevel>0)&&(LivingCells<10))
                         {
                         Text_CurrentPixels.text = "Level Solved! Points used: " + PointsUsedForThatLevel;
                         Text_CurrentPixels.color = Color.magenta;
@@ -606,14 +607,14 @@ if (CurrentFrame>SkipFrames)
                     {
                     // Colour mode judges a level by births: any yellow cell means the pattern is
                     // still changing, and it resets the run of steps without births.
-                    if (cpy>0)
+                    if (YellowCells>0)
                         {
-                        Text_CurrentPixels.text = "Unstable cells: " + cpy;
+                        Text_CurrentPixels.text = "Unstable cells: " + YellowCells;
                         Text_CurrentPixels.color = Color.red;
                         StepsWithNoYellow = 0;
                         }
                         else
-                            if ((StepsForThatLevel>0)&&(cpy==0))
+                            if ((StepsForThatLevel>0)&&(YellowCells==0))
                             {
                                 // The counter is still 0 on the first step without births and
                                 // becomes 1 only after that step, so the win needs two steps in a
@@ -1296,7 +1297,7 @@ public void Button_ChangeSpeed_Click()
 public void Button_GenerateCode_Click() 
     {
     LevelCode = "";
-    cp = 0;
+    LivingCells = 0;
 
     for (int i = 0; i < sx; i++)
             {
