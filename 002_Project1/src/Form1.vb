@@ -7,12 +7,10 @@ Friend Class Form1
 	''' </summary>
 	Const m As Short = 56
 	Const n As Short = 29
-	Const vr As Short = 100
 	''' <summary>
 	''' Cell size in pixels, for drawing the cells and for finding the one clicked.
 	''' </summary>
 	Const CellSize As Short = 18
-	Const sm As Short = -10
 	''' <summary>
 	''' Cells hold 0 or 1 as Object values, so the neighbour sums and comparisons are late-bound.
 	''' </summary>
@@ -257,7 +255,7 @@ Friend Class Form1
     ''' </summary>
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
         Dim i As Object, j As Object
-        Dim ps As Integer = 0
+        Dim mappixels As Integer = 0
         Dim s As Object
 
         ' Neighbours are read only from a, never from b, so every cell sees the previous
@@ -272,18 +270,10 @@ Friend Class Form1
                 s = a(i - 1, j - 1) + a(i - 1, j) + a(i - 1, j + 1) + a(i, j - 1) + a(i, j + 1) + a(i + 1, j - 1) + a(i + 1, j) + a(i + 1, j + 1)
                 '2/3	surving;	3	come to life
                 '0,1,4,5,6,7,8	die
-                Dim k As Object = 0
                 If s < 2 Or s > 3 Then
                     b(i, j) = 0
                 End If
                 If s = 3 Then b(i, j) = 1
-
-                If k = 4 And 2 < i And i < 54 And j > 2 And j < 27 Then
-                    a(i - 2, j - 2) = 1
-                    a(i + 2, j + 2) = 1
-                    a(i - 2, j + 2) = 1
-                    a(i + 2, j - 2) = 1
-                End If
 
             Next j
         Next i
@@ -297,9 +287,9 @@ Friend Class Form1
                     DrawCell(i, j)
                 End If
                 a(i, j) = b(i, j)
-                ' ps counts live cells in the new generation; the end test and the score both use
-                ' it.
-                ps = ps + b(i, j)
+                ' mappixels counts live cells in the new generation; the end test and the score
+                ' both use it.
+                mappixels = mappixels + b(i, j)
             Next j
         Next i
         gamesteps = gamesteps + 1
@@ -312,14 +302,14 @@ Friend Class Form1
 
         ' The final move is shown once the end countdown has been armed.
         If gamestepsfinal = 0 Then
-            Me.Text = "Practice of Chaos > Pixels on the map: " & Str(ps) & " / Pixels by the Player: " & Str(playerpixels) & " / Moves: " & Str(gamesteps)
+            Me.Text = "Practice of Chaos > Pixels on the map: " & Str(mappixels) & " / Pixels by the Player: " & Str(playerpixels) & " / Moves: " & Str(gamesteps)
         Else
-            Me.Text = "Practice of Chaos > Pixels on the map: " & Str(ps) & " / Pixels by the Player: " & Str(playerpixels) & " / Moves: " & Str(gamesteps) & " / Final move: " & Str(gamestepsfinal)
+            Me.Text = "Practice of Chaos > Pixels on the map: " & Str(mappixels) & " / Pixels by the Player: " & Str(playerpixels) & " / Moves: " & Str(gamesteps) & " / Final move: " & Str(gamestepsfinal)
         End If
         ' The countdown is armed only once. The first generation with fewer than 11 live cells
         ' sets the final step 11 generations later, e.g. 8 cells at step 150 gives 161. A later
         ' rise in population does not cancel or move it; only LoadLevel clears gamestepsfinal.
-        If ps < 11 And gamestepsfinal = 0 Then
+        If mappixels < 11 And gamestepsfinal = 0 Then
             gamestepsfinal = gamesteps + 11
         End If
         If gamesteps = gamestepsfinal Then
@@ -328,7 +318,7 @@ Friend Class Form1
             ' The score uses the live count at the final step. Finishing at step 161 with 6 cells
             ' left gives 2000 - 161 - 24 = 1815. Slow or crowded endings would go below zero and
             ' are clamped to 0.
-            totalscore = 2000 - gamestepsfinal - 4 * ps
+            totalscore = 2000 - gamestepsfinal - 4 * mappixels
             If totalscore < 0 Then
                 totalscore = 0
             End If
@@ -352,20 +342,6 @@ Friend Class Form1
 
         End If
     End Sub
-
-    Private Function DrawText(ByVal Text As String, ByVal xcoord As Single, ByVal ycoord As Single) As Bitmap
-
-        Dim bm As New Bitmap(100, 100)
-
-        Dim TextBrush As New SolidBrush(Color.Black)
-        Dim TextFont As New Font(FontFamily.GenericSerif, 40)
-        Dim TextLoc As New PointF(xcoord, 50)
-
-        Dim TextDrawFormat As New StringFormat
-        TextDrawFormat.FormatFlags = StringFormatFlags.DirectionRightToLeft
-
-        Return bm
-    End Function
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim i, j
@@ -1759,7 +1735,7 @@ Friend Class Form1
 
     Private Sub Form1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseClick
         If gamestarted = 1 Then
-            Dim i, j, k
+            Dim i, j
             ' MousePosition is in screen coordinates, so the form's screen position is subtracted
             ' before dividing by the 18-pixel cell size, with a further 20 taken from y. Int
             ' floors, so an offset of (370, 200) maps to i = 20, j = 10. Results of 0 or below
