@@ -22,7 +22,6 @@ int[,,] world; // the world in which the automaton will live is a globe
     
 private int size;
 private Texture2D texture;
-private Texture2D origtexture;
 /// <summary>
 /// clearArray is an all-black frame. tempArray is the frame being built; clicks and animations also
 /// draw into it before it is pushed to the texture.
